@@ -33,6 +33,40 @@ Partial Public Class Form1
     Dim CIVport As String
     Dim CIVaddress As String
 
+    '起動時: MyLog1.ini を読み、データベースを開いて Equipment, Mode, Freq を ds に読み込む
+    Public Sub New()
+        ExeFileLocation = IO.Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().Location)
+        For Each line As String In IO.File.ReadAllLines(ExeFileLocation & InitFileName)
+            Dim item() As String = line.Split(New Char() {"="c}, 2)
+            Select Case item(0).Trim()
+                Case "CallSign" : usrCallSign = item(1).Trim()
+                Case "CIVport" : CIVport = item(1).Trim()
+                Case "CIVaddress" : CIVaddress = item(1).Trim()
+                Case "ConnectionString" : connectionString = item(1).Trim()
+            End Select
+        Next
+        conDB = New MySqlConnection(connectionString)
+        conDB.Open()
+        ds = New DataSet
+        FillTablePartial(ds, "Equipment", "*", "order by ptn", connectionString)
+        FillTablePartial(ds, "Mode", "*", "", connectionString)
+        FillTablePartial(ds, "Freq", "*", "", connectionString)
+        ReDim RxBuf(255)
+
+        InitializeComponent()
+
+        For i As Integer = 0 To ds.Tables("Freq").Rows.Count - 1
+            ComboBoxFreq.Items.Add(ds.Tables("Freq").Rows(i)("freq"))
+        Next i
+        For i As Integer = 0 To ds.Tables("Mode").Rows.Count - 1
+            ComboBoxMode.Items.Add(ds.Tables("Mode").Rows(i)("mode"))
+        Next i
+        Equipment.Minimum = 1
+        Equipment.Maximum = ds.Tables("Equipment").Rows.Count
+        Form2xyCoodinate = New Point(40, 40)
+        Form2size = New Size(770, 300)
+    End Sub
+
     Private Sub upDateTime()
         ' In contest mode the logged time comes from the status bar text, which includes seconds;
         ' otherwise it uses strUTC, which stops at the minute.

@@ -1,0 +1,36 @@
+-- MyLog1 のテーブル (MySQL / MariaDB)。周波数は kHz、日時は UTC
+CREATE TABLE qsolog (
+  QSO INT AUTO_INCREMENT PRIMARY KEY,
+  date DATETIME NOT NULL,
+  callsign VARCHAR(20) NOT NULL,
+  freq INT NOT NULL,
+  mode VARCHAR(10) NOT NULL,
+  hisRST VARCHAR(5) NOT NULL,
+  myRST VARCHAR(5) NOT NULL,
+  myRadio INT NOT NULL,
+  myLoc VARCHAR(30),
+  hisName VARCHAR(30),
+  memo TEXT,
+  contest BOOLEAN NOT NULL DEFAULT FALSE,
+  QSLprom BOOLEAN NOT NULL DEFAULT FALSE,
+  QSLsend BOOLEAN NOT NULL DEFAULT FALSE,
+  QSLrecv BOOLEAN NOT NULL DEFAULT FALSE
+);
+
+CREATE TABLE equipment (
+  ptn INT AUTO_INCREMENT PRIMARY KEY,
+  Radio VARCHAR(30) NOT NULL,
+  Output VARCHAR(10) NOT NULL,
+  Ant VARCHAR(30) NOT NULL,
+  torokubi DATETIME NOT NULL
+);
+INSERT INTO equipment (Radio, Output, Ant, torokubi) VALUES ('IC-7300', '100W', 'Dipole', NOW());
+
+CREATE TABLE mode (mode VARCHAR(10) NOT NULL, rst VARCHAR(3) NOT NULL);
+INSERT INTO mode VALUES ('SSB', '59'), ('CW', '599'), ('AM', '59'), ('FM', '59'), ('RTTY', '599'), ('PSK', '599');
+
+CREATE TABLE freq (freq INT NOT NULL);
+INSERT INTO freq VALUES (1810), (3500), (7000), (14000), (21000), (28000), (50000);
+
+-- 呼出符号の国際分配: 先頭3文字を Asc(c1)*10000 + Asc(c2)*100 + Asc(c3) で表した範囲
+CREATE TABLE ituprefix (start INT NOT NULL, stop INT NOT NULL, country VARCHAR(40) NOT NULL);
