@@ -62,7 +62,10 @@ Public Class Form2
             ds2.Dispose()
             Me.Close()
         Else
+            ' Mono's grid fails to bind while it sizes columns to their cells, so sizing resumes after.
+            DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
             DataGridView1.DataSource = ds2.Tables("QsoLog")
+            DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCellsExceptHeader
         End If
     End Sub
 
