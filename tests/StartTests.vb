@@ -3,7 +3,6 @@ Public Class StartTests
     Public Sub J1_StartShowsTitleListsSetupAndUtcClock()
         OnUi(Sub()
                  Dim main = StartProgram()
-                 Pump(300)
                  Assert.Equal("MyLog1 for JA1TST", main.Text)
                  Assert.Equal({"1810", "3500", "7000", "14000", "21000", "28000", "50000"}, main.ComboBoxFreq.Items.Cast(Of Object).Select(Function(i) i.ToString()))
                  Assert.Equal({"SSB", "CW", "AM", "FM", "RTTY", "PSK"}, main.ComboBoxMode.Items.Cast(Of Object).Select(Function(i) i.ToString()))

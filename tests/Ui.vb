@@ -48,14 +48,14 @@ Module Ui
 
     ' The tables anew from db/MyLog1.sql, MyLog1.ini beside the exe, and the main window as the
     ' program starts it, through My.Forms.
-    Public Function StartProgram(Optional civPort As String = "") As MyLog1.Form1
-        Sql("DROP TABLE IF EXISTS qsolog, equipment, mode, freq, ituprefix;" & IO.File.ReadAllText(ExeFolder & "/MyLog1.sql"))
+    Public Function StartProgram(Optional civPort As String = "", Optional seedSql As String = "") As MyLog1.Form1
+        Sql("DROP TABLE IF EXISTS qsolog, equipment, mode, freq, ituprefix;" & IO.File.ReadAllText(ExeFolder & "/MyLog1.sql") & seedSql)
         IO.File.WriteAllText(ExeFolder & "/MyLog1.ini", "CallSign=JA1TST" & vbLf & "CIVport=" & civPort & vbLf &
                              "CIVaddress=94" & vbLf & "ConnectionString=" & TestDb & vbLf)
         IO.File.Delete(ExeFolder & "/MyLog1.log")
         MyLog1.My.Forms.Form1 = Nothing
         MyLog1.My.Forms.Form1.Show()
-        Pump(50)
+        Pump(250)
         Return MyLog1.My.Forms.Form1
     End Function
 
@@ -67,8 +67,13 @@ Module Ui
         Loop While Now < until
     End Sub
 
+    ' Raises a control's event as the user's action would, through its On... method.
+    Public Sub Fire(target As Control, onEvent As String, args As EventArgs)
+        GetType(Control).GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {args})
+    End Sub
+
     Public Sub Press(target As Control, key As Keys)
-        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {New KeyEventArgs(key)})
+        Fire(target, "OnKeyDown", New KeyEventArgs(key))
     End Sub
 
     ' Before a step that opens a modal window: once it shows, answer runs on it and closes it.
