@@ -106,8 +106,9 @@ Public Class Form2
             If Not DataBaseModule.ExecuteNonQuery(Form1.conDB, sqlStr) Then
                 MsgBox("QSOデータの削除に失敗しました")
             Else
-                ' The grid row is removed only after the database delete succeeds.
-                DataGridView1.Rows.RemoveAt(i)
+                ' The grid row is removed only after the database delete succeeds, through its data
+                ' row, as Mono's grid leaves the data row in place on RemoveAt.
+                CType(DataGridView1.Rows(i).DataBoundItem, DataRowView).Delete()
             End If
         End If
 

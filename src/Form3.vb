@@ -16,7 +16,7 @@ Public Class Form3
 
         Dim i As Integer
         Dim ws As String
-        ws = ds3.Tables("QsoLog").Rows(0)("Date")
+        ws = ds3.Tables("QsoLog").Rows(0)("Date").ToString()
         ' The date text must be at least 16 characters. If character 15 is a colon, only the first
         ' 15 are kept, cutting before that colon; otherwise 16 are kept. This replaces the value
         ' set above.
@@ -104,8 +104,9 @@ Public Class Form3
             If Not ExecuteNonQuery(Form1.conDB, SQLcommand) Then
                 MsgBox("QSOデータの削除に失敗しました")
             Else
-                ' The grid row is removed only when the database delete succeeded.
-                Form2.DataGridView1.Rows.RemoveAt(recNumRough)
+                ' The grid row is removed only when the database delete succeeded, through its data
+                ' row, as Mono's grid leaves the data row in place on RemoveAt.
+                CType(Form2.DataGridView1.Rows(recNumRough).DataBoundItem, DataRowView).Delete()
             End If
             Me.Close()
         End If
@@ -160,7 +161,8 @@ Public Class Form3
 
         ExecuteNonQuery(Form1.conDB, SQLcommand)
         ' Form2 is closed before this form and shown again after it, so its default instance is
-        ' created and loaded anew.
+        ' created and loaded anew. Mono does not close a form that this dialog keeps disabled.
+        Form2.Enabled = True
         Form2.Close()
         Me.Close()
         Form2.Show()
