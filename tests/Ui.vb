@@ -11,12 +11,15 @@ Module Ui
     Public Const TestDb As String = "server=127.0.0.1;port=3306;database=mylog1test;user id=mylog1;password=mylog1;SslMode=None;CharSet=utf8mb4"
     Public LastMessage As String
     Private ReadOnly uiContext As SynchronizationContext = StartUiThread()
+    Private uiFailure As Exception
 
     Private Function StartUiThread() As SynchronizationContext
         Dim ready As New ManualResetEvent(False)
         Dim context As SynchronizationContext = Nothing
         Dim thread As New Thread(Sub()
                                      context = New WindowsFormsSynchronizationContext()
+                                     ' An exception in an event handler fails the test (Mono would end the program).
+                                     AddHandler Application.ThreadException, Sub(sender, e) uiFailure = If(uiFailure, e.Exception)
                                      ready.Set()
                                      Application.Run()
                                  End Sub)
@@ -36,6 +39,8 @@ Module Ui
                                failure = ex
                            End Try
                        End Sub, Nothing)
+        failure = If(failure, uiFailure)
+        uiFailure = Nothing
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
@@ -53,6 +58,9 @@ Module Ui
         IO.File.WriteAllText(ExeFolder & "/MyLog1.ini", "CallSign=JA1TST" & vbLf & "CIVport=" & civPort & vbLf &
                              "CIVaddress=94" & vbLf & "ConnectionString=" & TestDb & vbLf)
         IO.File.Delete(ExeFolder & "/MyLog1.log")
+        For Each openForm In Application.OpenForms.Cast(Of Form)().ToList()
+            openForm.Dispose()
+        Next
         MyLog1.My.Forms.Form1 = Nothing
         MyLog1.My.Forms.Form1.Show()
         Pump(250)
