@@ -543,9 +543,15 @@ Partial Public Class Form1
         ' FEFEではじまる場合のデータのみ取り扱う
         For iRet = 0 To (RxBufLength - 1) Step 1
             str = str & ByteToHex(RxBuf(iRet))
+            ' One read may hold several replies; each frame before the last, ended by FD, is parsed
+            ' by itself.
+            If RxBuf(iRet) = &HFD And iRet < RxBufLength - 1 Then
+                FreqAndMode(str)
+                str = ""
+            End If
         Next
-        ' The buffer is emptied after every parse, so each call sees only the bytes from one read;
-        ' a frame split over two reads is parsed as two pieces.
+        ' The buffer is emptied after every parse, so a frame split over two reads is parsed as two
+        ' pieces.
         RxBufLength = 0
         FreqAndMode(str)
     End Sub
