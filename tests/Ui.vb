@@ -61,7 +61,6 @@ Module Ui
         For Each openForm In Application.OpenForms.Cast(Of Form)().ToList()
             openForm.Dispose()
         Next
-        MyLog1.My.Forms.Form1 = Nothing
         MyLog1.My.Forms.Form1.Show()
         Pump(250)
         Return MyLog1.My.Forms.Form1
