@@ -562,9 +562,9 @@ Partial Public Class Form1
         Dim ex As Exception
 
         Try
-            ' This handler runs on the serial port's worker thread, so Frequency and Mode are
-            ' written here and read by the UI timer. Reads fill RxBuf from RxBufLength up to its
-            ' capacity.
+            ' This handler runs on the serial port's worker thread (under Mono, from the UI timer), so
+            ' Frequency and Mode are written here and read by the UI timer. Reads fill RxBuf from
+            ' RxBufLength up to its capacity.
             ret = COMPort.Read(RxBuf, RxBufLength, RxBuf.Length - RxBufLength)
             If ret = 0 Then Exit Sub
 
@@ -581,6 +581,8 @@ Partial Public Class Form1
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Dim freqText As String = ""
+        ' Mono never raises DataReceived, so under Mono the timer hands the waiting replies to it.
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso COMPort.IsOpen AndAlso COMPort.BytesToRead > 0 Then COMPort_DataReceived(COMPort, Nothing)
         utcTime = TimeZoneInfo.ConvertTimeToUtc(Now)
         ' utcTime.ToString follows the current culture; the slash-to-dash replacement assumes a
         ' slash-separated date.

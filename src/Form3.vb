@@ -160,12 +160,13 @@ Public Class Form3
         If CheckBoxQSLrecv.checked Then SQLcommand += "1)" Else SQLcommand += "0)"
 
         ExecuteNonQuery(Form1.conDB, SQLcommand)
-        ' Form2 is closed before this form and shown again after it, so its default instance is
-        ' created and loaded anew. Mono does not close a form that this dialog keeps disabled.
-        Form2.Enabled = True
-        Form2.Close()
+        ' Form2 is closed and shown again once this dialog has closed, so its default instance is
+        ' created and loaded anew; Mono does not close a form while a modal dialog is active.
         Me.Close()
-        Form2.Show()
+        Form2.BeginInvoke(Sub()
+                              Form2.Close()
+                              Form2.Show()
+                          End Sub)
     End Sub
 
 End Class

@@ -1,6 +1,3 @@
-Imports System.IO.Ports
-Imports System.Reflection
-
 Public Class CivTests
     <Fact>
     Public Sub J1_PortNotThereGivesMessageAndStartsWithoutRadio()
@@ -19,14 +16,10 @@ Public Class CivTests
         OnUi(Sub()
                  Dim main = StartProgram(civPort:="/dev/ttyUSB-civ")
                  Dim deadline As Date = Now.AddSeconds(10)
-                 Do While main.COMPort.BytesToRead < 19 And Now < deadline
+                 Do While main.StatusStrip.Items(2).Text <> "CW" And Now < deadline
                      Pump(100)
                  Loop
                  Assert.Equal({"FEFE940003FD", "FEFE940004FD"}, IO.File.ReadAllLines(ExeFolder & "/../../../../stubs/civ/radio.log"))
-                 ' Mono never raises DataReceived: the test raises it, as Windows would with the replies waiting.
-                 GetType(SerialPort).GetMethod("OnDataReceived", BindingFlags.NonPublic Or BindingFlags.Instance, Nothing,
-                                               {GetType(SerialDataReceivedEventArgs)}, Nothing).Invoke(main.COMPort, {Nothing})
-                 Pump(300)
                  Assert.Equal({"7025kHz", "CW"}, {main.StatusStrip.Items(1).Text, main.StatusStrip.Items(2).Text})
                  Press(main.TextBoxCall, Keys.Enter)
                  Assert.Equal({"7025", "CW", "599", "599"}, {main.ComboBoxFreq.Text, main.ComboBoxMode.Text, main.TextBoxHisRST.Text, main.TextBoxMyRST.Text})

@@ -118,17 +118,21 @@ Public Class LogListTests
                  SelectCall("JH5QRP")
                  WhenShown(Sub(editor)
                                Dim edit = CType(editor, MyLog1.Form3)
+                               ' The editor is the active window, as a click into it or a window manager makes it.
+                               Process.Start("xdotool", "windowfocus " & edit.Handle.ToString()).WaitForExit()
                                edit.TextBoxCall.Text = "JH5QRQ"
                                edit.CheckBoxQSLprom.Checked = True
                                edit.CheckBoxQSLrecv.Checked = True
                                edit.DoneDToolStripMenuItem.PerformClick()
                            End Sub)
                  MyLog1.My.Forms.Form2.EditEToolStripMenuItem.PerformClick()
+                 Pump(200)
                  Assert.Equal("2026-11-06 00:00:00|7025|CW|579|599|1|1|1", Sql("SELECT CONCAT_WS('|', date, freq, mode, hisRST, myRST, QSLprom, QSLsend, QSLrecv) FROM qsolog WHERE callsign = 'JH5QRQ'"))
                  Assert.Equal(0L, Sql("SELECT COUNT(*) FROM qsolog WHERE callsign = 'JH5QRP'"))
                  Dim list = MyLog1.My.Forms.Form2
                  Assert.True(list.Visible)
                  Assert.Contains("JH5QRQ", GridCalls())
+                 Assert.DoesNotContain("JH5QRP", GridCalls())
                  list.Close()
              End Sub)
     End Sub
