@@ -582,7 +582,7 @@ Partial Public Class Form1
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Dim freqText As String = ""
         ' Mono never raises DataReceived, so under Mono the timer hands the waiting replies to it.
-        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso COMPort.IsOpen AndAlso COMPort.BytesToRead > 0 Then COMPort_DataReceived(COMPort, Nothing)
+        If COMPort.IsOpen AndAlso Type.GetType("Mono.Runtime") IsNot Nothing AndAlso COMPort.BytesToRead > 0 Then COMPort_DataReceived(COMPort, Nothing)
         utcTime = TimeZoneInfo.ConvertTimeToUtc(Now)
         ' utcTime.ToString follows the current culture; the slash-to-dash replacement assumes a
         ' slash-separated date.
