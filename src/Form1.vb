@@ -214,7 +214,7 @@ Partial Public Class Form1
         iValue = iDigit * 16
 
         iDigit = bHex.IndexOf(hex2digit(1))
-        If iDigit < 0 Then Return iValue
+        If iDigit < 0 Then Return -1
         iValue = iValue + iDigit
         Return iValue
     End Function
@@ -540,20 +540,21 @@ Partial Public Class Form1
         Dim iRet As Integer
         Dim arrayByte() As Byte
         Dim lenArray As Integer
+        Dim frameStart As Integer = 0
         ' FEFEではじまる場合のデータのみ取り扱う
         For iRet = 0 To (RxBufLength - 1) Step 1
             str = str & ByteToHex(RxBuf(iRet))
-            ' One read may hold several replies; each frame before the last, ended by FD, is parsed
-            ' by itself.
-            If RxBuf(iRet) = &HFD And iRet < RxBufLength - 1 Then
+            ' One read may hold several replies; each frame, ended by FD, is parsed by itself.
+            If RxBuf(iRet) = &HFD Then
                 FreqAndMode(str)
                 str = ""
+                frameStart = iRet + 1
             End If
         Next
-        ' The buffer is emptied after every parse, so a frame split over two reads is parsed as two
-        ' pieces.
-        RxBufLength = 0
-        FreqAndMode(str)
+        ' The bytes of a frame not yet ended by FD stay at the start of the buffer, so a frame split
+        ' over two reads is parsed whole after the second.
+        RxBufLength = RxBufLength - frameStart
+        Array.Copy(RxBuf, frameStart, RxBuf, 0, RxBufLength)
     End Sub
     ' CIV受信時、リグから送り込まれるバイト列を受信しバッファに書き込む
     Private Sub COMPort_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles COMPort.DataReceived

@@ -47,8 +47,9 @@ Public Class Form2
             strWhere = "where Callsign like '%" & EscapeSql(Form1.TextBoxCall.Text) & "%'"
         ElseIf Form1.ListCommand = "Date" Then
             ' Only the first ten characters are matched as a prefix, so any time part stored after
-            ' the date still matches; shorter text throws.
-            strWhere = "where Date like '" & EscapeSql(Form1.TextBoxDate.Text.Substring(0, 10)) & "%'"
+            ' the date still matches; shorter text, as after Apply in the editor once the date box
+            ' has been cleared, is matched as it is.
+            strWhere = "where Date like '" & EscapeSql(Strings.Left(Form1.TextBoxDate.Text, 10)) & "%'"
         ElseIf Form1.ListCommand = "All" Then
             strWhere = "order by Date desc"
         Else
@@ -74,6 +75,7 @@ Public Class Form2
         Dim dlg As System.Windows.Forms.DialogResult
 
         'QSO=No　を取得する
+        If DataGridView1.CurrentCellAddress.Y < 0 Then Exit Sub
         numQSO = CInt(DataGridView1.Rows(DataGridView1.CurrentCellAddress.Y).Cells("QSO").Value)
 
         dlg = Form3.ShowDialog()
@@ -95,8 +97,9 @@ Public Class Form2
                    Windows.Forms.MessageBoxIcon.Question, Windows.Forms.MessageBoxDefaultButton.Button2) _
                                                                  = Windows.Forms.DialogResult.Yes Then
 
-            ' This is -1 when the grid has no current cell.
+            ' This is -1 when the grid has no current cell, and then nothing is deleted.
             i = DataGridView1.CurrentCellAddress.Y
+            If i < 0 Then Exit Sub
             ' Column 0 is used as the QSO number; user column reordering changes only the display
             ' order, not this index.
             strQSO = CStr(DataGridView1(0, i).Value)

@@ -26,11 +26,13 @@ Public Class Form3
             TextBoxDate.text = ws.Substring(0, 16)
         End If
 
+        ComboBoxFreq.items.clear()
         For i = 0 To Form1.ds.Tables("Freq").Rows.Count - 1 'Freq
             ComboBoxFreq.items.add(Form1.ds.Tables("Freq").Rows(i)("freq"))
         Next i
         ComboBoxFreq.Text = ds3.Tables("QsoLog").Rows(0)("Freq")
 
+        ComboBoxMode.items.clear()
         For i = 0 To Form1.ds.Tables("Mode").Rows.Count - 1 'Mode
             ComboBoxMode.items.add(Form1.ds.Tables("Mode").Rows(i)("mode"))
         Next i
@@ -130,18 +132,16 @@ Public Class Form3
     End Sub
 
     ''' <summary>
-    ''' Apply replaces the record by deleting it and inserting the form's values. QSO is not in the
-    ''' insert's column list, so the new row does not keep the old QSO value.
+    ''' Apply replaces the record by inserting the form's values and then deleting the old record,
+    ''' so a failed insert leaves it in place. QSO is not in the insert's column list, so the new
+    ''' row does not keep the old QSO value.
     ''' </summary>
     Private Sub DoneDToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DoneDToolStripMenuItem.Click
-        'delete処理
         Dim recNumRough As Integer
         Dim recNumPrecise As String
         recNumRough = Form2.DataGridView1.CurrentCellAddress.Y
         recNumPrecise = Form2.DataGridView1.Item(0, recNumRough).Value
         Dim SQLcommand As String
-        SQLcommand = "DELETE FROM qsolog WHERE QSO = " & recNumPrecise
-        ExecuteNonQuery(Form1.conDB, SQLcommand)
 
         'insert処理
         SQLcommand = "INSERT INTO qsolog (date, callsign, freq, mode, hisRST, myRST, myRadio, myLoc, "
@@ -159,7 +159,14 @@ Public Class Form3
         If CheckBoxQSLsend.checked Then SQLcommand += "1, " Else SQLcommand += "0, "
         If CheckBoxQSLrecv.checked Then SQLcommand += "1)" Else SQLcommand += "0)"
 
-        ExecuteNonQuery(Form1.conDB, SQLcommand)
+        If Not ExecuteNonQuery(Form1.conDB, SQLcommand) Then
+            MsgBox("QSOデータの登録に失敗しました")
+            Exit Sub
+        End If
+
+        'delete処理
+        SQLcommand = "DELETE FROM qsolog WHERE QSO = " & recNumPrecise
+        If Not ExecuteNonQuery(Form1.conDB, SQLcommand) Then MsgBox("QSOデータの削除に失敗しました")
         ' Form2 is closed and shown again once this dialog has closed, so its default instance is
         ' created and loaded anew; Mono does not close a form while a modal dialog is active.
         Me.Close()

@@ -128,7 +128,8 @@ Public Class Form5
             'ここまで来たら時間が有効であることを保証された
             TimeEndDate = TimeBeginDate + New TimeSpan(HourPeriod, 0, 0) - New TimeSpan(0, 0, 1)
             ConvertDateTimeFormat(TimeBeginDate.ToString(), TimeBeginStr)
-            ConvertDateTimeFormat(TimeEndDate.ToString(), TimeEndStr)
+            ' The end keeps its seconds, so QSOs in the period's last minute are exported too.
+            TimeEndStr = TimeEndDate.ToString("yyyy-MM-dd HH:mm:ss")
             '未入力がなく，時間指定が文法的に正しければ書き込み開始
             WriteFileFromDB(Form1.ExeFileLocation + "\" + TextBoxFileName.Text + ".CSV", TimeBeginStr, TimeEndStr, CbTimeToJST.Checked)
         Else

@@ -25,4 +25,31 @@ Public Class CivTests
                  Assert.Equal({"7025", "CW", "599", "599"}, {main.ComboBoxFreq.Text, main.ComboBoxMode.Text, main.TextBoxHisRST.Text, main.TextBoxMyRST.Text})
              End Sub)
     End Sub
+
+    ' The radio's reply comes after the echo of the request and over two reads, as socat hands the
+    ' test's two writes to the program's port.
+    <Fact>
+    Public Sub J16_ReplyAfterEchoAndSplitOverTwoReadsIsParsedWhole()
+        Using radio = Process.Start(New ProcessStartInfo("socat", "PTY,link=/dev/ttyUSB-civtest,raw,echo=0 STDIO") With {
+                                    .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True})
+            OnUi(Sub()
+                     Do Until IO.File.Exists("/dev/ttyUSB-civtest")
+                         Pump(50)
+                     Loop
+                     Dim main = StartProgram(civPort:="/dev/ttyUSB-civtest")
+                     LastMessage = Nothing
+                     Dim errorBox = WhenShown(Reply(DialogResult.OK))
+                     For Each piece In {New Byte() {&HFE, &HFE, &H94, 0, 3, &HFD, &HFE, &HFE, 0, &H94, 3, 0, &H50}, New Byte() {2, &H14, 0, &HFD}}
+                         radio.StandardInput.BaseStream.Write(piece, 0, piece.Length)
+                         radio.StandardInput.BaseStream.Flush()
+                         Pump(500)
+                     Next
+                     errorBox.Dispose()
+                     Assert.Null(LastMessage)
+                     Assert.Equal("14025kHz", main.StatusStrip.Items(1).Text)
+                     main.Dispose() ' the port closes before its other end goes
+                 End Sub)
+            radio.Kill()
+        End Using
+    End Sub
 End Class

@@ -34,7 +34,7 @@ Public Class EquipmentExportHelpTests
         OnUi(Sub()
                  Dim main = StartProgram(seedSql:="INSERT INTO qsolog (date, callsign, freq, mode, hisRST, myRST, myRadio, myLoc, hisName, contest) VALUES " &
                      "('2026-12-01 10:15', 'JA1ABC', 7025, 'CW', '599', '599', 1, '001', '25', TRUE), ('2026-12-01 11:30', 'JA3CCC', 3900, 'SSB', '59', '59', 1, '002', '27', TRUE), " &
-                     "('2026-12-01 12:00', 'JA2XYZ', 7025, 'CW', '599', '599', 1, '003', '11', TRUE), ('2026-12-01 10:20', 'JA4DDD', 7025, 'CW', '599', '599', 1, '', '', FALSE);")
+                     "('2026-12-01 11:59:30', 'JA5EEE', 7025, 'CW', '599', '599', 1, '003', '30', TRUE), ('2026-12-01 12:00', 'JA2XYZ', 7025, 'CW', '599', '599', 1, '004', '11', TRUE), ('2026-12-01 10:20', 'JA4DDD', 7025, 'CW', '599', '599', 1, '', '', FALSE);")
                  IO.File.Delete(ExeFolder & "/TEST.CSV")
                  main.ContestCToolStripMenuItem.PerformClick()
                  Dim export = MyLog1.My.Forms.Form5
@@ -54,7 +54,8 @@ Public Class EquipmentExportHelpTests
                  export.CbTimeToJST.Checked = True
                  WhenShown(Reply(DialogResult.OK))
                  export.btnStart.PerformClick()
-                 Assert.Equal({"2026/12/01 19:15:00, CW, 7, JA1ABC, 599, 001, 599, 25", "2026/12/01 20:30:00, SSB, ERROR, JA3CCC, 59, 002, 59, 27"},
+                 Assert.Equal({"2026/12/01 19:15:00, CW, 7, JA1ABC, 599, 001, 599, 25", "2026/12/01 20:30:00, SSB, ERROR, JA3CCC, 59, 002, 59, 27",
+                               "2026/12/01 20:59:30, CW, 7, JA5EEE, 599, 003, 599, 30"},
                               IO.File.ReadAllLines(ExeFolder & "/TEST.CSV"))
                  Assert.False(export.Visible)
                  main.ContestCToolStripMenuItem.PerformClick()

@@ -78,6 +78,11 @@ Public Class LogListTests
                  Assert.Equal(20L, Sql("SELECT COUNT(*) FROM qsolog"))
                  Assert.DoesNotContain("JH5QRP", GridCalls())
                  Assert.Equal(20, GridCalls().Length)
+                 ' With no current cell, Yes deletes nothing.
+                 list.DataGridView1.CurrentCell = Nothing
+                 WhenShown(Reply(DialogResult.Yes))
+                 list.DeleteDToolStripMenuItem.PerformClick()
+                 Assert.Equal(20L, Sql("SELECT COUNT(*) FROM qsolog"))
                  list.Close()
              End Sub)
     End Sub
@@ -114,12 +119,24 @@ Public Class LogListTests
     Public Sub J21_ApplyReplacesTheQsoAndListsItAgain()
         OnUi(Sub()
                  Dim main = StartProgram(seedSql:=TwentyOneQsos)
-                 main.AllAToolStripMenuItem.PerformClick()
+                 main.TextBoxDate.Text = "2026-11-06"
+                 main.DateDToolStripMenuItem.PerformClick()
+                 ' The date box is emptied, as Register does, while the list stays open.
+                 main.TextBoxDate.Text = ""
                  SelectCall("JH5QRP")
+                 Dim failedApply As String = ""
                  WhenShown(Sub(editor)
                                Dim edit = CType(editor, MyLog1.Form3)
                                ' The editor is the active window, as a click into it or a window manager makes it.
                                Process.Start("xdotool", "windowfocus " & edit.Handle.ToString()).WaitForExit()
+                               ' A date the database refuses: the message, and the QSO stays stored.
+                               Dim storedDate As String = edit.TextBoxDate.Text
+                               edit.TextBoxDate.Text = "2026/11/0x 0:00"
+                               LastMessage = ""
+                               WhenShown(Reply(DialogResult.OK))
+                               edit.DoneDToolStripMenuItem.PerformClick()
+                               failedApply = LastMessage & "|" & CStr(Sql("SELECT COUNT(*) FROM qsolog WHERE callsign = 'JH5QRP'")) & "|" & edit.Visible
+                               edit.TextBoxDate.Text = storedDate
                                edit.TextBoxCall.Text = "JH5QRQ"
                                edit.CheckBoxQSLprom.Checked = True
                                edit.CheckBoxQSLrecv.Checked = True
@@ -127,6 +144,7 @@ Public Class LogListTests
                            End Sub)
                  MyLog1.My.Forms.Form2.EditEToolStripMenuItem.PerformClick()
                  Pump(200)
+                 Assert.Equal("QSOデータの登録に失敗しました|1|True", failedApply)
                  Assert.Equal("2026-11-06 00:00:00|7025|CW|579|599|1|1|1", Sql("SELECT CONCAT_WS('|', date, freq, mode, hisRST, myRST, QSLprom, QSLsend, QSLrecv) FROM qsolog WHERE callsign = 'JH5QRQ'"))
                  Assert.Equal(0L, Sql("SELECT COUNT(*) FROM qsolog WHERE callsign = 'JH5QRP'"))
                  Dim list = MyLog1.My.Forms.Form2

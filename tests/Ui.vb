@@ -84,7 +84,8 @@ Module Ui
     End Sub
 
     ' Before a step that opens a modal window: once it shows, answer runs on it and closes it.
-    Public Sub WhenShown(answer As Action(Of Form))
+    ' Disposing the timer it returns stops the wait.
+    Public Function WhenShown(answer As Action(Of Form)) As Windows.Forms.Timer
         Dim before As List(Of Form) = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible).ToList()
         Dim timer As New Windows.Forms.Timer With {.Interval = 20}
         AddHandler timer.Tick, Sub()
@@ -94,7 +95,8 @@ Module Ui
                                    answer(shown)
                                End Sub
         timer.Start()
-    End Sub
+        Return timer
+    End Function
 
     ' The answer to a message box: its text goes to LastMessage, then the button is pressed.
     Public Function Reply(button As DialogResult) As Action(Of Form)
