@@ -111,6 +111,9 @@ Public Class LogListTests
                  Next
                  Assert.Equal("JH6QRP|2026/11/07 0:00|579|599|7025|CW|TOKYO|TARO|memo|IC-7300 100W Dipole|True|False", shown)
                  Assert.Equal("JH6QRP|IC-7300 100W Dipole", recalled)
+                 ' With no current cell, Edit opens nothing.
+                 list.DataGridView1.CurrentCell = Nothing
+                 list.EditEToolStripMenuItem.PerformClick()
                  list.Close()
              End Sub)
     End Sub
