@@ -268,7 +268,7 @@ Partial Public Class Form1
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'CIVのポート名を自動検出により設定
         Dim findFlag As Boolean = False
-        Dim FoundCOMport As [String]()
+        Dim FoundCOMport As String()
 
 
         LabelQSO.Text = ""
@@ -319,10 +319,9 @@ Partial Public Class Form1
         Return System.Text.RegularExpressions.Regex.IsMatch(str, ptn)
     End Function
     Private Sub PrefixSearch(ByVal strPrefix As String)
-        Dim con As New MySqlConnection
         Dim myDS As New DataSet
         Dim retString As String
-        Dim cnt As Integer
+        Dim prefixCode As Integer
         Dim prefixString As String
 
         ' A two-character prefix is padded with "A" so that the three-character encoding still
@@ -333,8 +332,8 @@ Partial Public Class Form1
         ' Packs three character codes into one integer so the lookup is a single range test. For
         ' example, "JA1" gives 74*10000 + 65*100 + 49 = 746549. ITUprefix start and stop must use
         ' the same encoding. Only the first three characters are used.
-        cnt = Asc(strPrefix) * 10000 + Asc(strPrefix.Substring(1, 1)) * 100 + Asc(strPrefix.Substring(2, 1))
-        prefixString = "where start <= " & cnt & " and stop >= " & cnt
+        prefixCode = Asc(strPrefix) * 10000 + Asc(strPrefix.Substring(1, 1)) * 100 + Asc(strPrefix.Substring(2, 1))
+        prefixString = "where start <= " & prefixCode & " and stop >= " & prefixCode
         If FillTablePartial(myDS, "ITUprefix", "country", prefixString, connectionString) Then
             ' If several ranges match, only the first row returned is used.
             retString = myDS.Tables("ITUprefix").Rows(0).Item("country")
@@ -343,7 +342,6 @@ Partial Public Class Form1
         End If
         MsgBox(retString, MsgBoxStyle.OkOnly, "Prefix Search")
         myDS.Dispose()
-        con.Dispose()
     End Sub
     Private Sub TextBoxCall_KeyDown(sender As Object, e As KeyEventArgs) Handles TextBoxCall.KeyDown
        Select Case e.KeyCode
@@ -408,7 +406,7 @@ Partial Public Class Form1
 
         ' Stops the Enter character from reaching the text box after KeyDown has already handled
         ' it. The other KeyPress handlers do the same.
-        If e.KeyChar = CChar(ChrW(Keys.Enter)) Then e.Handled = True
+        If e.KeyChar = ChrW(Keys.Enter) Then e.Handled = True
 
     End Sub
     Private Sub EqupmentEToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EqupmentEToolStripMenuItem.Click
@@ -448,7 +446,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub TextBoxDate_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxDate.KeyPress
-        If e.KeyChar = CChar(ChrW(Keys.Enter)) Then e.Handled = True
+        If e.KeyChar = ChrW(Keys.Enter) Then e.Handled = True
     End Sub
 
     Private Sub TextBoxDate_Enter(sender As Object, e As EventArgs) Handles TextBoxDate.Enter
@@ -536,10 +534,7 @@ Partial Public Class Form1
     ' Rxbufをバイナリ→16進数文字列に変換する
     Private Sub ParseRxbuf()
         Dim str As String = ""
-        Dim temp As String = ""
         Dim iRet As Integer
-        Dim arrayByte() As Byte
-        Dim lenArray As Integer
         Dim frameStart As Integer = 0
         ' FEFEではじまる場合のデータのみ取り扱う
         For iRet = 0 To (RxBufLength - 1) Step 1
@@ -560,7 +555,6 @@ Partial Public Class Form1
     Private Sub COMPort_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles COMPort.DataReceived
 
         Dim ret As Integer
-        Dim ex As Exception
 
         Try
             ' This handler runs on the serial port's worker thread (under Mono, from the UI timer), so
@@ -574,7 +568,7 @@ Partial Public Class Form1
             ' FEFEではじまる場合のデータのみ取り扱う
             ParseRxbuf()
 
-        Catch ex
+        Catch ex As Exception
             MsgBox(ex.Message)
         End Try
 
@@ -649,7 +643,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub TextBoxHisName_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxHisName.KeyPress
-        If e.KeyChar = CChar(ChrW(Keys.Enter)) Then e.Handled = True
+        If e.KeyChar = ChrW(Keys.Enter) Then e.Handled = True
     End Sub
 
     Private Sub CheckBoxContest_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxContest.CheckedChanged
@@ -689,7 +683,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub TextBoxContestBegin_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxContestBegin.KeyPress
-        If e.KeyChar = CChar(ChrW(Keys.Enter)) Then e.Handled = True
+        If e.KeyChar = ChrW(Keys.Enter) Then e.Handled = True
     End Sub
 
     Private Sub TextBoxMyLoc_KeyDown(sender As Object, e As KeyEventArgs) Handles TextBoxMyLoc.KeyDown
@@ -705,7 +699,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub TextBoxMyLoc_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxMyLoc.KeyPress
-        If e.KeyChar = CChar(ChrW(Keys.Enter)) Then e.Handled = True
+        If e.KeyChar = ChrW(Keys.Enter) Then e.Handled = True
     End Sub
 
     Private Sub TextBoxHisRST_KeyDown(sender As Object, e As KeyEventArgs) Handles TextBoxHisRST.KeyDown
@@ -719,7 +713,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub TextBoxHisRST_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxHisRST.KeyPress
-        If e.KeyChar = CChar(ChrW(Keys.Enter)) Then e.Handled = True
+        If e.KeyChar = ChrW(Keys.Enter) Then e.Handled = True
     End Sub
 
     Private Sub TextBoxMyRST_KeyDown(sender As Object, e As KeyEventArgs) Handles TextBoxMyRST.KeyDown
@@ -733,7 +727,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub TextBoxMyRST_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxMyRST.KeyPress
-        If e.KeyChar = CChar(ChrW(Keys.Enter)) Then e.Handled = True
+        If e.KeyChar = ChrW(Keys.Enter) Then e.Handled = True
     End Sub
 
     Private Sub CheckBox001_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox001.CheckedChanged
