@@ -39,11 +39,11 @@ Partial Class Form1
         Me.Label7 = New System.Windows.Forms.Label()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.FileFToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ExitXToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ImportIToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ExportXToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ContestCToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.ExitXToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ExitXToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.EditEToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.EqupmentEToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ViewVToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -208,16 +208,16 @@ Partial Class Form1
         '
         'FileFToolStripMenuItem
         '
-        Me.FileFToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ExitXToolStripMenuItem, Me.ExportXToolStripMenuItem, Me.ToolStripSeparator1, Me.ExitXToolStripMenuItem1})
+        Me.FileFToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ImportIToolStripMenuItem, Me.ExportXToolStripMenuItem, Me.ToolStripSeparator1, Me.ExitXToolStripMenuItem})
         Me.FileFToolStripMenuItem.Name = "FileFToolStripMenuItem"
         Me.FileFToolStripMenuItem.Size = New System.Drawing.Size(57, 22)
         Me.FileFToolStripMenuItem.Text = "File(&F)"
         '
-        'ExitXToolStripMenuItem
+        'ImportIToolStripMenuItem
         '
-        Me.ExitXToolStripMenuItem.Name = "ExitXToolStripMenuItem"
-        Me.ExitXToolStripMenuItem.Size = New System.Drawing.Size(131, 22)
-        Me.ExitXToolStripMenuItem.Text = "Inport(&I)"
+        Me.ImportIToolStripMenuItem.Name = "ImportIToolStripMenuItem"
+        Me.ImportIToolStripMenuItem.Size = New System.Drawing.Size(131, 22)
+        Me.ImportIToolStripMenuItem.Text = "Inport(&I)"
         '
         'ExportXToolStripMenuItem
         '
@@ -237,11 +237,11 @@ Partial Class Form1
         Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
         Me.ToolStripSeparator1.Size = New System.Drawing.Size(128, 6)
         '
-        'ExitXToolStripMenuItem1
+        'ExitXToolStripMenuItem
         '
-        Me.ExitXToolStripMenuItem1.Name = "ExitXToolStripMenuItem1"
-        Me.ExitXToolStripMenuItem1.Size = New System.Drawing.Size(131, 22)
-        Me.ExitXToolStripMenuItem1.Text = "Exit(&X)"
+        Me.ExitXToolStripMenuItem.Name = "ExitXToolStripMenuItem"
+        Me.ExitXToolStripMenuItem.Size = New System.Drawing.Size(131, 22)
+        Me.ExitXToolStripMenuItem.Text = "Exit(&X)"
         '
         'EditEToolStripMenuItem
         '
@@ -541,10 +541,10 @@ Partial Class Form1
     Friend WithEvents CheckBoxContest As System.Windows.Forms.CheckBox
     Friend WithEvents LabelRIG As System.Windows.Forms.Label
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents ExitXToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportIToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents LabelQSO As System.Windows.Forms.Label
     Friend WithEvents ExportXToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ExitXToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExitXToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents LatestLToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CallCToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PartialPToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -424,7 +424,7 @@ Partial Public Class Form1
         & ds.Tables("equipment").Rows(RigNumber).Item("Ant")
     End Sub
 
-    Private Sub ExitXToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ExitXToolStripMenuItem1.Click
+    Private Sub ExitXToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExitXToolStripMenuItem.Click
         If MessageBox.Show("プログラムを終了しますか？", Me.Text,
                 MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question,
                 MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then

@@ -145,7 +145,7 @@ Public Class MainWindowTests
         OnUi(Sub()
                  Dim main = StartProgram()
                  WhenShown(Reply(DialogResult.No))
-                 main.ExitXToolStripMenuItem1.PerformClick()
+                 main.ExitXToolStripMenuItem.PerformClick()
                  Assert.Equal("プログラムを終了しますか？", LastMessage)
                  LastMessage = ""
                  WhenShown(Reply(DialogResult.Cancel))
