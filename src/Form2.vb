@@ -72,13 +72,11 @@ Public Class Form2
 
     Private Sub EditEToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles EditEToolStripMenuItem.Click
 
-        Dim dlg As System.Windows.Forms.DialogResult
-
         'QSO=No　を取得する
         If DataGridView1.CurrentCellAddress.Y < 0 Then Exit Sub
         numQSO = CInt(DataGridView1.Rows(DataGridView1.CurrentCellAddress.Y).Cells("QSO").Value)
 
-        dlg = Form3.ShowDialog()
+        Form3.ShowDialog()
 
     End Sub
 

@@ -95,20 +95,20 @@ Public Class Form3
         MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
             'delete処理
 
-            Dim recNumRough As Integer
-            Dim recNumPrecise As String
+            Dim rowIndex As Integer
+            Dim qsoNumber As String
             ' The row under the grid's current cell is taken as the record to delete. Its first
             ' column holds the QSO key.
-            recNumRough = Form2.DataGridView1.CurrentCellAddress.Y
-            recNumPrecise = Form2.DataGridView1.Item(0, recNumRough).Value
+            rowIndex = Form2.DataGridView1.CurrentCellAddress.Y
+            qsoNumber = Form2.DataGridView1.Item(0, rowIndex).Value
             Dim SQLcommand As String
-            SQLcommand = "DELETE FROM qsolog WHERE QSO = " & recNumPrecise
+            SQLcommand = "DELETE FROM qsolog WHERE QSO = " & qsoNumber
             If Not ExecuteNonQuery(Form1.conDB, SQLcommand) Then
                 MsgBox("QSOデータの削除に失敗しました")
             Else
                 ' The grid row is removed only when the database delete succeeded, through its data
                 ' row, as Mono's grid leaves the data row in place on RemoveAt.
-                CType(Form2.DataGridView1.Rows(recNumRough).DataBoundItem, DataRowView).Delete()
+                CType(Form2.DataGridView1.Rows(rowIndex).DataBoundItem, DataRowView).Delete()
             End If
             Me.Close()
         End If
@@ -137,10 +137,10 @@ Public Class Form3
     ''' row does not keep the old QSO value.
     ''' </summary>
     Private Sub DoneDToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DoneDToolStripMenuItem.Click
-        Dim recNumRough As Integer
-        Dim recNumPrecise As String
-        recNumRough = Form2.DataGridView1.CurrentCellAddress.Y
-        recNumPrecise = Form2.DataGridView1.Item(0, recNumRough).Value
+        Dim rowIndex As Integer
+        Dim qsoNumber As String
+        rowIndex = Form2.DataGridView1.CurrentCellAddress.Y
+        qsoNumber = Form2.DataGridView1.Item(0, rowIndex).Value
         Dim SQLcommand As String
 
         'insert処理
@@ -165,7 +165,7 @@ Public Class Form3
         End If
 
         'delete処理
-        SQLcommand = "DELETE FROM qsolog WHERE QSO = " & recNumPrecise
+        SQLcommand = "DELETE FROM qsolog WHERE QSO = " & qsoNumber
         If Not ExecuteNonQuery(Form1.conDB, SQLcommand) Then MsgBox("QSOデータの削除に失敗しました")
         ' Form2 is closed and shown again once this dialog has closed, so its default instance is
         ' created and loaded anew; Mono does not close a form while a modal dialog is active.

@@ -20,9 +20,6 @@ Public Class Form4
     End Sub
 
     Private Sub ReplaceRToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReplaceRToolStripMenuItem.Click
-        Dim d As DateTime = DateTime.Now
-        Dim ds As DateTime = d.Date
-
         Dim rowPosition As Integer = NudEquipment.Value - 1
 
         Form1.ds.Tables("Equipment").Rows(rowPosition).Item("Radio") = TextBoxRadio.Text
@@ -30,7 +27,7 @@ Public Class Form4
         Form1.ds.Tables("Equipment").Rows(rowPosition).Item("Ant") = TextBoxAntenna.Text
         ' The table keeps only today's date, with the time at 00:00. The database stamp comes from
         ' the server's now() instead.
-        Form1.ds.Tables("Equipment").Rows(rowPosition).Item("torokubi") = ds
+        Form1.ds.Tables("Equipment").Rows(rowPosition).Item("torokubi") = DateTime.Today
 
         Dim strSQL As String = "UPDATE equipment SET Radio = '" & MySqlHelper.EscapeString(TextBoxRadio.Text) & "', "
         strSQL &= "Output = '" & MySqlHelper.EscapeString(TextBoxOutput.Text) & "', "
@@ -45,16 +42,13 @@ Public Class Form4
     End Sub
 
     Private Sub AppendAToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AppendAToolStripMenuItem.Click
-
-        Dim dt As DateTime = DateTime.Now
-        Dim ds As DateTime = dt.Date
         Dim row As DataRow = Form1.ds.Tables("Equipment").NewRow
 
         ''編集結果をテーブルに格納
         row("Radio") = TextBoxRadio.Text
         row("Output") = TextBoxOutput.Text
         row("Ant") = TextBoxAntenna.Text
-        row("torokubi") = ds
+        row("torokubi") = DateTime.Today
         ' The new row takes the last index, which the picker can reach only after its maximum
         ' rises by one.
         Form1.ds.Tables("Equipment").Rows.Add(row)

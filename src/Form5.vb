@@ -65,10 +65,9 @@ Public Class Form5
     Private Sub WriteFileFromDB(ByVal Filename As String, ByVal TimeBegin As String, ByVal TimeEnd As String, ByVal JST As Boolean)
 
         Dim Row As DataRow
-        Dim Count As Integer
         Dim Cond As String
-        Dim Temp1 As String = ""
-        Dim TimeBeginDate As Date
+        Dim Band As String = ""
+        Dim QsoDate As Date
         Dim Temp As String
 
         Cond = "where Date >= '" + TimeBegin + "' and Date <= '" + TimeEnd + "' and contest = true order by Date"
@@ -84,19 +83,18 @@ Public Class Form5
             Me.Close()
             Exit Sub
         End If
-        Count = ds5.Tables("QsoLog").Rows.Count
         ' The default StreamWriter constructor overwrites an existing file of the same name.
         Using sw As New IO.StreamWriter(Filename)
             For Each Row In ds5.Tables("QsoLog").Rows
                 ' Date, Mode, Band, Callsign, hisRST, myLoc, myRST, hisName
-                TimeBeginDate = Date.Parse(Row("Date"))
+                QsoDate = Date.Parse(Row("Date"))
                 ' The nine-hour shift applies only to written times. The query range stays as
                 ' entered.
-                If (JST <> False) Then
-                    TimeBeginDate += New TimeSpan(9, 0, 0)
+                If JST Then
+                    QsoDate += New TimeSpan(9, 0, 0)
                 End If
-                FreqToBand(Integer.Parse(Row("Freq")), Temp1)
-                sw.WriteLine(TimeBeginDate.ToString() + ", " & Row("Mode") & ", " & Temp1 & ", " & Row("Callsign") & ", " _
+                FreqToBand(Integer.Parse(Row("Freq")), Band)
+                sw.WriteLine(QsoDate.ToString() + ", " & Row("Mode") & ", " & Band & ", " & Row("Callsign") & ", " _
                     & Row("hisRST") & ", " & Row("myLoc") & ", " & Row("myRST") & ", " & Row("hisName"))
             Next
         End Using
