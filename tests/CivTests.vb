@@ -1,6 +1,6 @@
 Public Class CivTests
     <Fact>
-    Public Sub J1_PortNotThereGivesMessageAndStartsWithoutRadio()
+    Public Sub PortNotThereGivesMessageAndStartsWithoutRadio()
         OnUi(Sub()
                  WhenShown(Reply(DialogResult.OK))
                  Dim main = StartProgram(civPort:="/dev/ttyUSB-none")
@@ -12,7 +12,7 @@ Public Class CivTests
 
     ' Runs against the stand-in radio of stubs/civ, address 94 at 7025000 Hz in CW (tests/run starts it).
     <Fact>
-    Public Sub J16_RadioRepliesSetStatusBarAndEmptyEnterCopiesThem()
+    Public Sub RadioRepliesSetStatusBarAndEmptyEnterCopiesThem()
         OnUi(Sub()
                  Dim main = StartProgram(civPort:="/dev/ttyUSB-civ")
                  Dim deadline As Date = Now.AddSeconds(10)
@@ -29,7 +29,7 @@ Public Class CivTests
     ' The radio's reply comes after the echo of the request and over two reads, as socat hands the
     ' test's two writes to the program's port.
     <Fact>
-    Public Sub J16_ReplyAfterEchoAndSplitOverTwoReadsIsParsedWhole()
+    Public Sub ReplyAfterEchoAndSplitOverTwoReadsIsParsedWhole()
         Using radio = Process.Start(New ProcessStartInfo("socat", "PTY,link=/dev/ttyUSB-civtest,raw,echo=0 STDIO") With {
                                     .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True})
             OnUi(Sub()

@@ -1,6 +1,6 @@
 Public Class EquipmentExportHelpTests
     <Fact>
-    Public Sub J12_EquipmentEditorShowsReplacesAndAppendsSetups()
+    Public Sub EquipmentEditorShowsReplacesAndAppendsSetups()
         OnUi(Sub()
                  Dim main = StartProgram(seedSql:="INSERT INTO equipment (Radio, Output, Ant, torokubi) VALUES ('IC-705', '10W', 'Whip', NOW());")
                  Dim shown As String = ""
@@ -30,7 +30,7 @@ Public Class EquipmentExportHelpTests
     End Sub
 
     <Fact>
-    Public Sub J13_ExportWritesTheContestQsosOfThePeriod()
+    Public Sub ExportWritesTheContestQsosOfThePeriod()
         OnUi(Sub()
                  Dim main = StartProgram(seedSql:="INSERT INTO qsolog (date, callsign, freq, mode, hisRST, myRST, myRadio, myLoc, hisName, contest) VALUES " &
                      "('2026-12-01 10:15', 'JA1ABC', 7025, 'CW', '599', '599', 1, '001', '25', TRUE), ('2026-12-01 11:30', 'JA3CCC', 3900, 'SSB', '59', '59', 1, '002', '27', TRUE), " &
@@ -71,7 +71,7 @@ Public Class EquipmentExportHelpTests
     End Sub
 
     <Fact>
-    Public Sub J14_AboutShowsVersionAndManualOpensIndexHtml()
+    Public Sub AboutShowsVersionAndManualOpensIndexHtml()
         OnUi(Sub()
                  Dim main = StartProgram()
                  WhenShown(Reply(DialogResult.OK))

@@ -21,7 +21,7 @@ Public Class LogListTests
     End Sub
 
     <Fact>
-    Public Sub J11_ListMenuSelectsByItsCondition()
+    Public Sub ListMenuSelectsByItsCondition()
         OnUi(Sub()
                  Dim main = StartProgram(seedSql:=TwentyOneQsos)
                  Dim last20 = Listed(main.LatestLToolStripMenuItem)
@@ -43,7 +43,7 @@ Public Class LogListTests
     End Sub
 
     <Fact>
-    Public Sub J17_NoMatchIsLoggedAndClosesAndViewReopensWhereItWas()
+    Public Sub NoMatchIsLoggedAndClosesAndViewReopensWhereItWas()
         OnUi(Sub()
                  Dim main = StartProgram()
                  main.AllAToolStripMenuItem.PerformClick()
@@ -62,7 +62,7 @@ Public Class LogListTests
     End Sub
 
     <Fact>
-    Public Sub J18_DeleteRemovesTheSelectedQsoOnlyAfterYes()
+    Public Sub DeleteRemovesTheSelectedQsoOnlyAfterYes()
         OnUi(Sub()
                  Dim main = StartProgram(seedSql:=TwentyOneQsos)
                  main.AllAToolStripMenuItem.PerformClick()
@@ -88,7 +88,7 @@ Public Class LogListTests
     End Sub
 
     <Fact>
-    Public Sub J19_J20_J23_EditShowsTheSelectedQsoAndRecallRestoresIt()
+    Public Sub EditShowsTheSelectedQsoAndRecallRestoresIt()
         OnUi(Sub()
                  Dim main = StartProgram(seedSql:=TwentyOneQsos & "INSERT INTO equipment (Radio, Output, Ant, torokubi) VALUES ('IC-705', '10W', 'Whip', NOW());")
                  main.AllAToolStripMenuItem.PerformClick()
@@ -119,7 +119,7 @@ Public Class LogListTests
     End Sub
 
     <Fact>
-    Public Sub J21_ApplyReplacesTheQsoAndListsItAgain()
+    Public Sub ApplyReplacesTheQsoAndListsItAgain()
         OnUi(Sub()
                  Dim main = StartProgram(seedSql:=TwentyOneQsos)
                  main.TextBoxDate.Text = "2026-11-06"
@@ -159,7 +159,7 @@ Public Class LogListTests
     End Sub
 
     <Fact>
-    Public Sub J22_DeleteInEditorRemovesTheQso()
+    Public Sub DeleteInEditorRemovesTheQso()
         OnUi(Sub()
                  Dim main = StartProgram(seedSql:=TwentyOneQsos)
                  main.AllAToolStripMenuItem.PerformClick()

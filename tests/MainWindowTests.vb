@@ -4,7 +4,7 @@ Public Class MainWindowTests
     Private Const EarlierQso As String = "INSERT INTO qsolog (date, callsign, freq, mode, hisRST, myRST, myRadio) VALUES ('2026-01-02 3:04', 'JA1ABC', 7025, 'CW', '599', '599', 1);"
 
     <Fact>
-    Public Sub J2_CallCheckCountsEarlierQsosAndFillsDate()
+    Public Sub CallCheckCountsEarlierQsosAndFillsDate()
         OnUi(Sub()
                  Dim main = StartProgram()
                  main.TextBoxCall.Text = "JA1ABC"
@@ -24,7 +24,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J3_ShortCallSearchesPrefix()
+    Public Sub ShortCallSearchesPrefix()
         OnUi(Sub()
                  Dim main = StartProgram()
                  main.TextBoxCall.Text = "JA1"
@@ -39,7 +39,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J4_NumbersSetFrequencyOrReportAndEmptyEnterFillsDefaults()
+    Public Sub NumbersSetFrequencyOrReportAndEmptyEnterFillsDefaults()
         OnUi(Sub()
                  Dim main = StartProgram()
                  main.TextBoxCall.Text = "7025"
@@ -61,7 +61,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J5_F12KeepsCallForUpAndHisNameF12TwiceClearsCall()
+    Public Sub F12KeepsCallForUpAndHisNameF12TwiceClearsCall()
         OnUi(Sub()
                  Dim main = StartProgram()
                  main.TextBoxCall.Text = "JA1ABC"
@@ -79,7 +79,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J6_ModeSetsBothReports()
+    Public Sub ModeSetsBothReports()
         OnUi(Sub()
                  Dim main = StartProgram()
                  main.ComboBoxMode.SelectedIndex = 1
@@ -90,7 +90,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J7_PickerShowsThatSetup()
+    Public Sub PickerShowsThatSetup()
         OnUi(Sub()
                  Dim main = StartProgram(seedSql:="INSERT INTO equipment (Radio, Output, Ant, torokubi) VALUES ('IC-705', '10W', 'Whip', NOW());")
                  Assert.Equal(2D, main.Equipment.Maximum)
@@ -100,7 +100,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J9_ContestCountsSinceBeginOpensListAndNumbers001()
+    Public Sub ContestCountsSinceBeginOpensListAndNumbers001()
         OnUi(Sub()
                  Dim main = StartProgram(seedSql:=EarlierQso)
                  main.CheckBoxContest.Checked = True
@@ -128,7 +128,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J10_DateBoxFillsUtcWithSecondsInContest()
+    Public Sub DateBoxFillsUtcWithSecondsInContest()
         OnUi(Sub()
                  Dim main = StartProgram()
                  Fire(main.TextBoxDate, "OnDoubleClick", EventArgs.Empty)
@@ -141,7 +141,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J15_NoKeepsTheWindowOpen()
+    Public Sub NoKeepsTheWindowOpen()
         OnUi(Sub()
                  Dim main = StartProgram()
                  WhenShown(Reply(DialogResult.No))
@@ -156,7 +156,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J15_YesEndsTheProgram()
+    Public Sub YesEndsTheProgram()
         OnUi(Sub() StartProgram().Hide())
         Using program = Process.Start(New ProcessStartInfo("mono", "MyLog1.exe") With {.WorkingDirectory = ExeFolder, .UseShellExecute = False})
             Process.Start("xdotool", "search --sync --onlyvisible --name ""MyLog1 for JA1TST"" windowfocus sleep 2 key alt+f sleep 1 key x").WaitForExit()

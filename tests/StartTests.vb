@@ -1,6 +1,6 @@
 Public Class StartTests
     <Fact>
-    Public Sub J1_StartShowsTitleListsSetupAndUtcClock()
+    Public Sub StartShowsTitleListsSetupAndUtcClock()
         OnUi(Sub()
                  Dim main = StartProgram()
                  Assert.Equal("MyLog1 for JA1TST", main.Text)
@@ -14,7 +14,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub J8_RegisterInsertsQsoAndClearsPerContactFields()
+    Public Sub RegisterInsertsQsoAndClearsPerContactFields()
         OnUi(Sub()
                  Dim main = StartProgram()
                  main.TextBoxCall.Text = "JA1ABC"
@@ -37,7 +37,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub J8_FailedInsertGivesMessageAndKeepsFields()
+    Public Sub FailedInsertGivesMessageAndKeepsFields()
         OnUi(Sub()
                  Dim main = StartProgram()
                  main.TextBoxCall.Text = "JA1ABC"
@@ -68,7 +68,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub J8_MissingFieldGivesMessage()
+    Public Sub MissingFieldGivesMessage()
         OnUi(Sub()
                  Dim main = StartProgram()
                  WhenShown(Reply(DialogResult.OK))
